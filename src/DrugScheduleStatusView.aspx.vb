@@ -666,7 +666,7 @@ Namespace ASP
             CType(ctrl, IAttributeAccessor).SetAttribute("class", "LGBorder LGShadow")
             ' The fixed 200px height with overflow auto makes a long result scroll inside the box
             ' instead of lengthening the page.
-            CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%; margin-top: 0px; height: 200px; overflow: auto; width: 100%;")
+            CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%; margin-top: 0px; height: 200px; overflow: auto;")
             Dim resultsGrid As GridView
             Dim parser As IParserAccessor = ctrl
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    " & vbCrLf & "                                       " & vbCrLf & "                                            "))
