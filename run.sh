@@ -7,7 +7,6 @@ set -e
 cd "$(dirname "$0")"
 ROOT=$PWD
 RUN=$(mktemp -d)
-export MONO_IOMAP=all
 
 need=()
 command -v fastcgi-mono-server4 >/dev/null || need+=(mono-fastcgi-server4 libmono-system-web-extensions4.0-cil)
