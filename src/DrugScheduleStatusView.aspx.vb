@@ -347,9 +347,7 @@ Namespace ASP
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "lblSlno"
             CType(ctrl, IAttributeAccessor).SetAttribute("style", "padding-left:5px")
-            Dim label As Label = ctrl
-            Dim width As Unit = New Unit(39.0R, UnitType.Pixel)
-            label.Width = width
+            ctrl.Width = New Unit(39.0R, UnitType.Pixel)
             AddHandler ctrl.DataBinding, AddressOf __DataBinding__control19
             Return ctrl
         End Function
@@ -506,9 +504,7 @@ Namespace ASP
             ' No extraction method is passed, so this template binds one way only. Values posted
             ' back from these hidden fields are not read into the data item.
             field.ItemTemplate = New CompiledBindableTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control18), Nothing)
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(4.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(4.0R, UnitType.Percentage)
             field.HeaderText = "Sl#"
             Return field
         End Function
@@ -518,9 +514,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "PT_NO"
             field.HeaderText = "Patient ID"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(10.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(10.0R, UnitType.Percentage)
             Return field
         End Function
 
@@ -529,9 +523,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "PatientName"
             field.HeaderText = "Patient Name"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(20.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(20.0R, UnitType.Percentage)
             Return field
         End Function
 
@@ -540,9 +532,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Age"
             field.HeaderText = "Age"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(9.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(9.0R, UnitType.Percentage)
             Return field
         End Function
 
@@ -551,9 +541,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "Gender"
             field.HeaderText = "Gender"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(10.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(10.0R, UnitType.Percentage)
             Return field
         End Function
 
@@ -562,9 +550,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "RMC_DESC"
             field.HeaderText = "Room"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(10.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(10.0R, UnitType.Percentage)
             Return field
         End Function
 
@@ -573,9 +559,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "BDC_NO"
             field.HeaderText = "Bed No"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(7.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(7.0R, UnitType.Percentage)
             Return field
         End Function
 
@@ -584,9 +568,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "doc_name"
             field.HeaderText = "Doctor"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(20.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(20.0R, UnitType.Percentage)
             Return field
         End Function
 
@@ -595,9 +577,7 @@ Namespace ASP
             Dim field As BoundField = New BoundField()
             field.DataField = "AdmitDate"
             field.HeaderText = "Admit Date"
-            Dim style As TableItemStyle = field.ItemStyle
-            Dim width As Unit = New Unit(10.0R, UnitType.Percentage)
-            style.Width = width
+            field.ItemStyle.Width = New Unit(10.0R, UnitType.Percentage)
             ' The "/" here is also the current culture's date separator, as with the dates written
             ' during rendering.
             field.DataFormatString = "{0:dd/MM/yyyy}"
