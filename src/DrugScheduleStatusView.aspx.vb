@@ -376,9 +376,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control20(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             ' Me.Eval reads from the row currently being bound. Convert.ToString turns DBNull into
             ' an empty string, so a null column leaves the hidden value empty.
             target.Value = Convert.ToString(Me.Eval("pt_no"), CultureInfo.CurrentCulture)
@@ -395,9 +393,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control21(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = Convert.ToString(Me.Eval("ip_no"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -412,9 +408,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control22(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = Convert.ToString(Me.Eval("PatientName"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -429,9 +423,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control23(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = Convert.ToString(Me.Eval("Age"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -446,9 +438,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control24(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = Convert.ToString(Me.Eval("Gender"), CultureInfo.CurrentCulture)
         End Sub
 
@@ -463,9 +453,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control25(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim target As HtmlInputHidden = CType(sender, HtmlInputHidden)
-            container = CType(target.BindingContainer, IDataItemContainer)
             target.Value = Convert.ToString(Me.Eval("Gender"), CultureInfo.CurrentCulture)
         End Sub
 
